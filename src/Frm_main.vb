@@ -7,7 +7,7 @@ Public Class Frm_main
         myStrConn = Environment.GetEnvironmentVariable("DRALARIO_DB") & ""
         myUserCode = Environment.UserName
         myUserName = Environment.UserName
-        myReportPath = IO.Path.Combine(Application.StartupPath, "Reports")
+        myReportPath = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Frm_main).Assembly.Location), "Reports")
         ShowCompany()
     End Sub
 
