@@ -1124,7 +1124,7 @@ Public Class Frm_repanalysis
             End If
             If RadioButton4.Checked = True Then
                 mReportPath = myReportPath & "\Rep_analysisbyprojectcode.mrt"
-                mSqlStr = " Select  Part1 as Years,Recvmoney As Amount  "
+                mSqlStr = " Select  Projectdes,Part1 as Years,Recvmoney As Amount  "
                 mSqlStr = mSqlStr & " From View_Maindata  Order By Docno"
                 mTableName = "View_Maindata"
                 MyAdapt = New OleDbDataAdapter(mSqlStr, myConn)
