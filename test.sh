@@ -13,5 +13,12 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=:77
   sleep 1
 fi
+# The dashboard's print settings need a printer queue (Mono checks it); a placeholder queue on
+# this machine's own print server is added when there is none. Nothing is ever sent to it.
+if ! lpstat -d 2>/dev/null | grep -q ':'; then
+  pgrep -x cupsd >/dev/null || cupsd
+  sleep 1
+  lpadmin -p DralaRio -E -v ipp://localhost/printers/none && lpadmin -d DralaRio
+fi
 runner="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)"
 mono "$runner/xunit.console.exe" tests/bin/Release/net48/DralaRio.Tests.dll -noshadow "$@"
