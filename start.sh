@@ -6,4 +6,5 @@ cd "$(dirname "$0")"
 dotnet build src/DralaRio.vbproj -c Release -v q -nologo
 export DRALARIO_DB="$(db/server.sh dralario)"
 export MONO_IOMAP=all
+stubs/printer.sh
 exec mono src/bin/Release/net48/DralaRio.exe "$@"
