@@ -88,13 +88,13 @@ Public Module Ui
         OnOpen.Add(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) action(CType(f, T))))
     End Sub
 
-    ' Lets the windows run for a moment, so that the timer sees what opened.
-    Public Sub Pump(Optional ByVal ms As Integer = 300)
+    ' Lets the windows run until the timer has taken the report windows that opened.
+    Public Sub Pump(Optional ByVal ms As Integer = 5000)
         Dim until As Date = Now.AddMilliseconds(ms)
-        Do While Now < until
+        Do
             Application.DoEvents()
             Thread.Sleep(10)
-        Loop
+        Loop While Now < until AndAlso Application.OpenForms.OfType(Of StiViewerForm)().Any()
     End Sub
 
     ' Starts the program's main window anew, as the program's start does.
@@ -108,7 +108,6 @@ Public Module Ui
     ' Clicks a ribbon button of the main window and returns the screen it opened.
     Public Function Open(Of T As Form)(ByVal main As Frm_main, ByVal button As String) As T
         CType(main.MainRibbonControl.Items(button), ToolStripButton).PerformClick()
-        Pump(100)
         Return Application.OpenForms.OfType(Of T)().Last()
     End Function
 
