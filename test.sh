@@ -14,7 +14,8 @@ if [ -z "$DISPLAY" ]; then
   export DISPLAY=":$(cat .data/display)"
 fi
 stubs/printer.sh
-runner="$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)"
+packages="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')"
+runner="${packages%/}/xunit.runner.console/2.9.3/tools/net48"
 rc=0
 mono "$runner/xunit.console.exe" tests/bin/Release/net48/DralaRio.Tests.dll -noshadow -xml .data/results.xml "$@" || rc=$?
 count() { grep -o "<assembly [^>]*" .data/results.xml | grep -o " $1=\"[0-9]*" | grep -o "[0-9]*$"; }
