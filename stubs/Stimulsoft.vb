@@ -16,10 +16,9 @@ Namespace Global.Stimulsoft.Report
         Public ReadOnly Property Variables As New Dictionary(Of String, Object)
         Public ReadOnly Property Data As New DataSet
         Public Property ReportFile As String = ""
-        Public Property Template As String = ""
 
         Public Sub Load(ByVal path As String)
-            Template = File.ReadAllText(path)
+            File.ReadAllText(path)
             ReportFile = path
         End Sub
 

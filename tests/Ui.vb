@@ -5,14 +5,13 @@ Imports MySqlConnector
 Imports Stimulsoft.Report
 
 ' Drives the screens as a user would, on one thread that owns every window: it answers message
-' boxes (Yes or OK unless a test queued another answer), records their text, closes the report
+' boxes (Yes, or OK), records their text, closes the report
 ' windows after keeping their reports, and runs a test's action on a dialog when it opens.
 Public Module Ui
 
     Private ReadOnly Work As New BlockingCollection(Of Action)
     Private UiThread As Thread
     Public ReadOnly Messages As New List(Of String)
-    Public ReadOnly Answers As New Queue(Of DialogResult)
     Public ReadOnly Reports As New List(Of StiViewerForm)
     Private ReadOnly OnOpen As New List(Of KeyValuePair(Of Type, Action(Of Form)))
     Private ReadOnly Handled As New HashSet(Of Form)
@@ -30,7 +29,7 @@ Public Module Ui
         Dim done As New ManualResetEventSlim
         Work.Add(Sub()
                      Try
-                         Messages.Clear() : Answers.Clear() : Reports.Clear() : OnOpen.Clear()
+                         Messages.Clear() : Reports.Clear() : OnOpen.Clear()
                          body()
                      Catch ex As Exception
                          failure = ex
@@ -62,11 +61,7 @@ Public Module Ui
                 Handled.Add(f)
                 Messages.Add(CStr(t.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 Dim buttons As MessageBoxButtons = t.GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                If Answers.Count > 0 Then
-                    f.DialogResult = Answers.Dequeue()
-                Else
-                    f.DialogResult = If(buttons = MessageBoxButtons.YesNo, DialogResult.Yes, DialogResult.OK)
-                End If
+                f.DialogResult = If(buttons = MessageBoxButtons.YesNo, DialogResult.Yes, DialogResult.OK)
             ElseIf TypeOf f Is StiViewerForm Then
                 Handled.Add(f)
                 Reports.Add(f)
