@@ -41,6 +41,8 @@ Namespace Global.DevComponents.DotNetBar
                         BackColor = Color.FromArgb(191, 219, 255)
                         ForeColor = Color.Black
                 End Select
+                ' Mono's ToolStrip only stores the colours: the visible strip is drawn again here.
+                Invalidate()
             End Set
         End Property
     End Class

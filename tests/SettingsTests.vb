@@ -13,8 +13,11 @@ Public Class SettingsTests
                    Assert.Equal(New Date(2026, 1, 1), f.TxtBeginaccday.DateTime)
                    Assert.Equal("5", f.ComboRunningdigit.Text)
                    Assert.Equal(30D, f.TxtLogclear.Value)
-                   ' Picking a colour recolours the main window at once.
+                   ' Picking a colour recolours the main window at once: the ribbon is drawn again.
+                   Dim redrawn As Boolean = False
+                   AddHandler main.MainRibbonControl.Invalidated, Sub() redrawn = True
                    f.ComboFormcolor.SelectedIndex = 1
+                   Assert.True(redrawn)
                    Assert.Equal(eOffice2007ColorScheme.Silver, main.MainRibbonControl.Office2007ColorTable)
                    f.TxtCompanyname.Text = "สหกรณ์ออมทรัพย์"
                    f.TxtCompanytax.Text = "0105551234567"
