@@ -422,7 +422,7 @@ Partial Class Frm_showanalysis
         Me.LabelSumremain.ForeColor = System.Drawing.Color.Green
         Me.LabelSumremain.Location = New System.Drawing.Point(586, 479)
         Me.LabelSumremain.Name = "LabelSumremain"
-        Me.LabelSumremain.Size = New System.Drawing.Size(240, 13)
+        Me.LabelSumremain.Size = New System.Drawing.Size(240, 18)
         Me.LabelSumremain.TabIndex = 41
         Me.LabelSumremain.Text = "คงเหลือทั้งสิ้น : "
         Me.LabelSumremain.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -681,7 +681,7 @@ Partial Class Frm_showanalysis
         Me.Label8.ForeColor = System.Drawing.Color.Blue
         Me.Label8.Location = New System.Drawing.Point(586, 479)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(240, 13)
+        Me.Label8.Size = New System.Drawing.Size(240, 18)
         Me.Label8.TabIndex = 292
         Me.Label8.Text = "รวมทั้งสิ้น : "
         Me.Label8.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -920,7 +920,7 @@ Partial Class Frm_showanalysis
         Me.Label9.ForeColor = System.Drawing.Color.Red
         Me.Label9.Location = New System.Drawing.Point(586, 479)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(240, 13)
+        Me.Label9.Size = New System.Drawing.Size(240, 18)
         Me.Label9.TabIndex = 296
         Me.Label9.Text = "รวมทั้งสิ้น : "
         Me.Label9.TextAlign = System.Drawing.ContentAlignment.TopRight
