@@ -35,8 +35,20 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks.Printing
             If String.IsNullOrEmpty(file) Then file = Path.Combine(Path.GetTempPath(), DocumentName & ".png")
             Using bmp As New Bitmap(Form.Width, Form.Height)
                 Form.DrawToBitmap(bmp, New Rectangle(0, 0, bmp.Width, bmp.Height))
+                ' Mono draws the form alone: its controls follow, each at its place in the window.
+                DrawControls(Form, bmp, Form.Location)
                 bmp.Save(file, Imaging.ImageFormat.Png)
             End Using
+        End Sub
+
+        Private Shared Sub DrawControls(ByVal parent As Control, ByVal bmp As Bitmap, ByVal origin As Point)
+            For i As Integer = parent.Controls.Count - 1 To 0 Step -1
+                Dim c As Control = parent.Controls(i)
+                If Not c.Visible Then Continue For
+                Dim p As Point = parent.PointToScreen(c.Location)
+                c.DrawToBitmap(bmp, New Rectangle(p.X - origin.X, p.Y - origin.Y, c.Width, c.Height))
+                DrawControls(c, bmp, origin)
+            Next
         End Sub
     End Class
 

@@ -11,6 +11,24 @@ Public Class DashboardTests
         Return String.Join(",", Ui.GridRows(grid).Cast(Of DataGridViewRow).Select(Function(r) r.Cells(column).FormattedValue))
     End Function
 
+    ' Whether a picture holds a pixel of the colour.
+    Private Shared Function Holds(ByVal bmp As Bitmap, ByVal c As Color) As Boolean
+        For y As Integer = 0 To bmp.Height - 1
+            For x As Integer = 0 To bmp.Width - 1
+                If bmp.GetPixel(x, y).ToArgb() = c.ToArgb() Then Return True
+            Next
+        Next
+        Return False
+    End Function
+
+    ' Whether a label draws its text, in its own colour.
+    Private Shared Function Drawn(ByVal l As Label) As Boolean
+        Using bmp As New Bitmap(l.Width, l.Height)
+            l.DrawToBitmap(bmp, New Rectangle(0, 0, l.Width, l.Height))
+            Return Holds(bmp, l.ForeColor)
+        End Using
+    End Function
+
     <Fact>
     Public Sub ChartsBalancesAndRankingsShowTheYear()
         Ui.Run(Sub()
@@ -36,10 +54,13 @@ Public Class DashboardTests
                    f.BtnCal.PerformClick()
                    Assert.Equal("B1,B2|1,700.00,-50.00", Cells(f.GridControl, "Bookcode") & "|" & Cells(f.GridControl, "Forward"))
                    Assert.Equal("คงเหลือทั้งสิ้น : 1,650.00", f.LabelSumremain.Text)
+                   Assert.True(Drawn(f.LabelSumremain))
                    Assert.Equal("R1,R2", Cells(f.GridControlIncome, "Accsubcode"))
                    Assert.Equal("รวมทั้งสิ้น : 770.00", f.Label8.Text)
+                   Assert.True(Drawn(f.Label8))
                    Assert.Equal("P1", Cells(f.GridControlPay, "Accsubcode"))
                    Assert.Equal("รวมทั้งสิ้น : 50.00", f.Label9.Text)
+                   Assert.True(Drawn(f.Label9))
                    Assert.Empty(Ui.Messages)
                End Sub)
     End Sub
@@ -73,8 +94,10 @@ Public Class DashboardTests
                    Dim main As Frm_main = Ui.StartMain()
                    Dim f As Frm_showanalysis = Ui.Open(Of Frm_showanalysis)(main, "BtnShowanalysis")
                    Ui.Key(f, Keys.F5)
-                   Using img As Image = Image.FromFile(file)
+                   ' The picture holds the controls, not the window's background alone: the chart's red line.
+                   Using img As New Bitmap(file)
                        Assert.Equal(f.Width, img.Width)
+                       Assert.True(Holds(img, Color.Red))
                    End Using
                    IO.File.Delete(file)
                    f.Close()
