@@ -76,7 +76,7 @@ Public Class Frm_accsubcode
                     ToolStripDesign.Enabled = False
                 End If
                 If mCanopen = False Then
-                    myConn.Close()
+                    Me.Close()
                 End If
 
             End If
@@ -84,6 +84,7 @@ Public Class Frm_accsubcode
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
 

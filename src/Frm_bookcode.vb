@@ -67,12 +67,13 @@ Public Class Frm_bookcode
                 If Not mCandelete Then ToolStripDel.Enabled = False
                 If Not mCanprint Then ToolStripPrint.Enabled = False
                 If Not mCandesign Then ToolStripDesign.Enabled = False
-                If Not mCanopen Then myConn.Close()
+                If Not mCanopen Then Me.Close()
             End If
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
 

@@ -90,7 +90,7 @@ Public Class Frm_company
                 If mCanadd = False Then ToolStripAdd.Enabled = False
 
                 If mCanopen = False Then
-                    myConn.Close()
+                    Me.Close()
                 End If
 
             End If
@@ -98,6 +98,7 @@ Public Class Frm_company
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myConn.Close()
+            Me.Close()
         End Try
 
     End Sub

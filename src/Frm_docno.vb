@@ -71,7 +71,7 @@ Public Class Frm_docno
                 End If
 
                 If mCanopen = False Then
-                    myConn.Close()
+                    Me.Close()
                 End If
 
             End If
@@ -81,6 +81,7 @@ Public Class Frm_docno
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
 

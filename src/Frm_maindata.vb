@@ -86,7 +86,7 @@ Public Class Frm_maindata
                 If mCanprint = False Then ToolStripPrint.Enabled = False
                 If mCandesign = False Then ToolStripDesign.Enabled = False
 
-                If mCanopen = False Then myConn.Close()
+                If mCanopen = False Then Me.Close()
             End If
             myConn.Close()
 
@@ -94,6 +94,7 @@ Public Class Frm_maindata
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, _
                          "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
 
     End Sub

@@ -74,13 +74,14 @@ Public Class Frm_projectcode
                 If mCandelete = False Then ToolStripDel.Enabled = False
                 If mCanprint = False Then ToolStripPrint.Enabled = False
                 If mCandesign = False Then ToolStripDesign.Enabled = False
-                If mCanopen = False Then myConn.Close()
+                If mCanopen = False Then Me.Close()
             End If
 
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
     ''' <summary>

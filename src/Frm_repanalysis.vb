@@ -1234,7 +1234,7 @@ Public Class Frm_repanalysis
                     mCanprint = mResult("Canprint")
                     mCandesign = mResult("Candesign")
                     If mCanprint = False Then ToolStripPrint.Enabled = False
-                    If mCanopen = False Then myConn.Close()
+                    If mCanopen = False Then Me.Close()
                     If mCandesign = False Then ToolStripDesign.Enabled = False
                 End If
             End With
@@ -1242,6 +1242,7 @@ Public Class Frm_repanalysis
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
     ''' <summary>

@@ -1059,7 +1059,7 @@ Public Class Frm_repdetail
                 End If
 
                 If mCanopen = False Then
-                    myConn.Close()
+                    Me.Close()
                 End If
 
                 If mCandesign = False Then
@@ -1072,6 +1072,7 @@ Public Class Frm_repdetail
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
 
     End Sub

@@ -818,13 +818,14 @@ Public Class Frm_repsummary
                 mCanprint = CBool(myReader1.Item("Canprint"))
                 mCandesign = CBool(myReader1.Item("Candesign"))
                 If mCanprint = False Then ToolStripPrint.Enabled = False
-                If mCanopen = False Then myConn.Close()
+                If mCanopen = False Then Me.Close()
                 If mCandesign = False Then ToolStripDesign.Enabled = False
             End If
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
 

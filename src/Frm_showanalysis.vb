@@ -48,7 +48,7 @@ Public Class Frm_showanalysis
                 End If
 
                 If mCanopen = False Then
-                    myConn.Close()
+                    Me.Close()
                 End If
 
             End If
@@ -57,6 +57,7 @@ Public Class Frm_showanalysis
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myConn.Close()
+            Me.Close()
 
         End Try
     End Sub

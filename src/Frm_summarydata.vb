@@ -75,12 +75,13 @@ Public Class Frm_summarydata
                 If mCanprint = False Then ToolStripPrint.Enabled = False
                 If mCandesign = False Then ToolStripDesign.Enabled = False
 
-                If mCanopen = False Then myConn.Close()
+                If mCanopen = False Then Me.Close()
             End If
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
     End Sub
 

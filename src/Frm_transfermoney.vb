@@ -79,7 +79,7 @@ Public Class Frm_transfermoney
                     If Not mCandelete Then ToolStripDel.Enabled = False
                     If Not mCanprint Then ToolStripPrint.Enabled = False
                     If Not mCandesign Then ToolStripDesign.Enabled = False
-                    If Not mCanopen Then myConn.Close()
+                    If Not mCanopen Then Me.Close()
                 End If
 
             End With
@@ -87,6 +87,7 @@ Public Class Frm_transfermoney
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
+            Me.Close()
         End Try
 
     End Sub

@@ -86,4 +86,25 @@ Public Class SettingsTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub WithoutTheRightToOpenOrWhenTheRightsCannotBeReadNoScreenStaysOpen()
+        Ui.Run(Sub()
+                   Db.Reset()
+                   Dim main As Frm_main = Ui.StartMain()
+                   For Each b As ToolStripItem In main.MainRibbonControl.Items
+                       Db.Exec("Insert Into Permission (Personcode,Formname,Canopen) Values (?,?,0)", Environment.UserName, "Frm_" & b.Name.Substring(3).ToLower())
+                       b.PerformClick()
+                       Application.DoEvents()
+                       Assert.Empty(Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot main AndAlso Not f.IsDisposed))
+                   Next
+                   Assert.Empty(Ui.Messages)
+                   Db.Reset()
+                   myStrConn &= ";Database=nosuchdb"
+                   main.MainRibbonControl.Items("BtnProjectcode").PerformClick()
+                   Application.DoEvents()
+                   Assert.StartsWith("ไม่สามารถจัดการข้อมูล เนื่องจาก", Ui.Messages.First())
+                   Assert.Empty(Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot main AndAlso Not f.IsDisposed))
+               End Sub)
+    End Sub
+
 End Class
