@@ -210,11 +210,12 @@ Public Class Frm_company
                 trans.Rollback()
             Catch
             End Try
+            Exit Sub
         Finally
             myConn.Close()
         End Try
 
-        ' The form closes whether or not the save succeeded.
+        ' The form closes after a successful save; after a failed one it stays open for a retry.
         Me.Close()
 
     End Sub
@@ -281,8 +282,8 @@ Public Class Frm_company
                 TxtLogclear.Value = dr("Logclear")
 
 
-                myConn.Close()
             End If
+            myConn.Close()
 
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -145,11 +145,12 @@ Public Class Frm_docno
             ' myTrans is still Nothing if opening the connection failed, so Rollback can throw
             ' here.
             Try : myTrans.Rollback() : Catch : End Try
+            Exit Sub
 
         Finally
             myConn.Close()
         End Try
-        ' The window closes after a failed save as well.
+        ' The window closes after a successful save; after a failed one it stays open for a retry.
         Me.Close()
     End Sub
     Private Sub ShowDocno()
@@ -183,9 +184,8 @@ Public Class Frm_docno
                 TxtPersoncoderef.Text = CStr(mDr("Personcoderef"))
                 TxtPersoncoderun.Value = CDec(mDr("Personcoderun"))
 
-                myConn.Close()
-
             End If
+            myConn.Close()
 
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถจัดการข้อมูล เนื่องจาก " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
