@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 Public Class Frm_accsubcode
 
     ''' <summary>
-    ''' Every permission starts as granted until CleckPermission finds a row for the current user.
+    ''' Every permission starts as granted until CheckPermission finds a row for the current user.
     ''' </summary>
     Dim mCanopen As Boolean = True
     Dim mCanadd As Boolean = True
@@ -20,10 +20,10 @@ Public Class Frm_accsubcode
         ToolTip.SetToolTip(BtnSeekaccsub, "ค้นหาข้อมูล")
         ' This keeps the designer caption so every SetMode call starts from the same base text.
         mFormtext = Text
-        CleckPermission()
+        CheckPermission()
         ClearText()
     End Sub
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim mCmd As New OleDbCommand
         Dim mFormName As String
         Dim mSql As String

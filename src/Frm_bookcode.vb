@@ -17,17 +17,17 @@ Public Class Frm_bookcode
 
     Private Sub Frm_bookcode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ToolTip.SetToolTip(BtnSeek, "ค้นหาข้อมูล")
-        ' The plain title is captured before CleckPermission and ClearText run. SetMode always
+        ' The plain title is captured before CheckPermission and ClearText run. SetMode always
         ' builds the mode title from this copy, not from the current title.
         mFormtext = Me.Text
-        CleckPermission()
+        CheckPermission()
         ClearText()
     End Sub
 
     ''' <summary>
     ''' Reads this user's Permission row for this form name and disables toolbar buttons to match.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim mCmd As New OleDbCommand
         Dim mFormname As String = Me.Name
         Dim mSql As String

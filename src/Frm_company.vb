@@ -20,7 +20,7 @@ Public Class Frm_company
     Private Sub Frm_company_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Permissions are read before the data so the save button is already disabled when the
         ' fields fill.
-        CleckPermission()
+        CheckPermission()
         ShowCompany()
 
     End Sub
@@ -51,7 +51,7 @@ Public Class Frm_company
         End If
     End Sub
 
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim cmd As New OleDbCommand
 
         Dim mFormname As String = "Frm_company"

@@ -8,7 +8,7 @@ Public Class Frm_docno
     Private mCanopen As Boolean = True
     Private mCanadd As Boolean = True
     Private Sub Frm_docno_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        CleckPermission()
+        CheckPermission()
         Call ShowDocno()
     End Sub
     Private Sub Frm_docno_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -37,7 +37,7 @@ Public Class Frm_docno
     ''' <summary>
     ''' Reads Canopen and Canadd for the current user and this form's name.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim mCmd As New OleDbCommand
         Dim strForm As String = "Frm_docno"
         Dim strSQL As String

@@ -33,18 +33,18 @@ Public Class Frm_maindata
         ' Captured before ClearText calls SetMode, so the stored base title carries no mode text.
         mFormtext = Me.Text
 
-        Call CleckPermission()     'ตรวจสอบ Permission การใช้งาน
+        Call CheckPermission()     'ตรวจสอบ Permission การใช้งาน
         Call ClearText()           'เคลียร์ข้อความ
 
     End Sub
 #End Region
 
-#Region "CleckPermission"
+#Region "CheckPermission"
     ''' <summary>
     ''' Loads this user's rights for this form and disables toolbar buttons to match. Only the first
     ''' matching row is used.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim cmd As New OleDb.OleDbCommand
         Dim FormName As String = Me.Name
         Dim SqlStr As String

@@ -22,10 +22,10 @@ Public Class Frm_projectcode
         mFormtext = Text
         ' Permissions must load before ClearText, because ClearText sets the starting Add mode and
         ' puts focus in the code box.
-        CleckPermission()
+        CheckPermission()
         ClearText()
     End Sub
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim mCmd As New OleDbCommand
         Dim mFormName As String
         Dim mReadData As OleDbDataReader

@@ -2,7 +2,7 @@ Imports Stimulsoft.Report
 Imports System.Data.OleDb
 Public Class Frm_repanalysis
     ''' <summary>
-    ''' These permission flags stay True until CleckPermission reads a Permission row for this user
+    ''' These permission flags stay True until CheckPermission reads a Permission row for this user
     ''' and form. PrintData and DesignReport exit at once when their flag is False.
     ''' </summary>
     Private mCanopen As Boolean = True
@@ -13,7 +13,7 @@ Public Class Frm_repanalysis
     ''' first shows.
     ''' </summary>
     Private Sub Frm_repanalysis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        CleckPermission()
+        CheckPermission()
         ClearText()
     End Sub
 
@@ -1205,7 +1205,7 @@ Public Class Frm_repanalysis
     ''' the toolbar button is disabled here, and PrintData and DesignReport test the flag
     ''' themselves, which also covers F5 and F6.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim MyCmd As New OleDbCommand
         Dim mSqlStr As String
         ' Me.Name is the designer name "Frm_repanalysis", so renaming the form changes the key

@@ -18,7 +18,7 @@ Public Class Frm_repdetail
     Private Sub Frm_repdetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Permissions are read before the form is reset, so the buttons are already enabled or
         ' disabled when the form first shows.
-        CleckPermission()   '-----เช็คปุ่มการทำงาน
+        CheckPermission()   '-----เช็คปุ่มการทำงาน
         ClearText()
     End Sub
 
@@ -1008,7 +1008,7 @@ Public Class Frm_repdetail
     ''' Reads this user's Canopen, Canprint and Candesign flags for this form and disables the Print
     ''' and Design buttons where those flags are False.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim myCmd As New OleDbCommand
         Dim myStrSql As String
         Dim myDatareader As OleDbDataReader

@@ -20,7 +20,7 @@ Public Class Frm_repsummary
     ''' already disabled when the user first sees the form.
     ''' </summary>
     Private Sub Frm_repsummary_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        CleckPermission()
+        CheckPermission()
         ClearText()
     End Sub
     ''' <summary>
@@ -784,7 +784,7 @@ Public Class Frm_repsummary
     ''' Reads this user's rights for this form, matched by the form's Name. Renaming the form breaks
     ''' the match, and then all three flags stay True.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim mCommand As New OleDbCommand
         Dim mFrmname As String
         mFrmname = Me.Name

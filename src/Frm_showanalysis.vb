@@ -5,13 +5,13 @@ Imports System.Data.OleDb
 ''' </summary>
 Public Class Frm_showanalysis
     ''' <summary>
-    ''' Both flags start True, and only CleckPermission changes them.
+    ''' Both flags start True, and only CheckPermission changes them.
     ''' </summary>
     Dim mCanopen As Boolean = True
     Dim mCanprint As Boolean = True
 
     'ตรวจสอบสิทธิการทำงาน
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim Sql As String
         Dim Rd As OleDbDataReader
         Dim Cmd As New OleDbCommand
@@ -79,7 +79,7 @@ Public Class Frm_showanalysis
         ' Balances default to today. GenCurrBook reads this date, so it must be set before that
         ' call.
         TxtCurrday.DateTime = Now.Date
-        CleckPermission()
+        CheckPermission()
         ' The setup must load before the charts and rankings, because they filter on the account
         ' codes it puts in the text boxes.
         ShowSetup()

@@ -28,11 +28,11 @@ Public Class Frm_summarydata
         ToolTip.SetToolTip(BtnSeekProject, "ค้นหารหัสโครงการ")
 
         mFormtext = Me.Text
-        Call CleckPermission()
+        Call CheckPermission()
         Call ClearText()
     End Sub
 
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim mCmd As New OleDb.OleDbCommand
         Dim mDr As OleDb.OleDbDataReader
         Dim mSql As String

@@ -34,14 +34,14 @@ Public Class Frm_transfermoney
         '
         mFormtext = Me.Text
         '
-        Call CleckPermission()
+        Call CheckPermission()
         Call ClearText()
     End Sub
     ''' <summary>
     ''' This loads the current user's rights for this form, keyed by Me.Name. With no Permission
     ''' row, all flags keep their True defaults. Only the first matching row is read.
     ''' </summary>
-    Private Sub CleckPermission()
+    Private Sub CheckPermission()
         Dim Rs As OleDbDataReader
         Dim cm As New OleDbCommand
         Dim mSql As String
