@@ -115,7 +115,7 @@ Public Class Frm_projectcode
     Private Sub Frm_projectcode_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         ' This swallows the Enter character after KeyDown has already moved focus, so it never
         ' reaches the focused control.
-        If e.KeyChar = Microsoft.VisualBasic.ChrW(13) Then e.Handled = True
+        If e.KeyChar = Chr(13) Then e.Handled = True
     End Sub
     Private Sub ToolStripClear_Click(sender As Object, e As EventArgs) Handles ToolStripClear.Click
         ClearText()

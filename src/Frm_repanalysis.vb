@@ -1277,7 +1277,7 @@ Public Class Frm_repanalysis
         BtnSeekBegin.Visible = True
         BtnSeekEnd.Visible = False
     End Sub
-    Private Sub RadioButton2__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
+    Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
         Label1.Text = "ประจำปี"
         Label2.Text = "รหัสบัญชีหลัก"
         Label3.Text = ""
@@ -1303,7 +1303,7 @@ Public Class Frm_repanalysis
         BtnSeekBegin.Visible = True
         BtnSeekEnd.Visible = False
     End Sub
-    Private Sub RadioButton3__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
+    Private Sub RadioButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
         Label1.Text = "ประจำปี"
         Label2.Text = "รหัสสมุด"
         Label3.Text = ""
@@ -1329,7 +1329,7 @@ Public Class Frm_repanalysis
         BtnSeekBegin.Visible = True
         BtnSeekEnd.Visible = False
     End Sub
-    Private Sub RadioButton4__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
+    Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
         Label1.Text = "ประจำปี"
         Label2.Text = "รหัสโครงการ"
         Label3.Text = ""
@@ -1359,7 +1359,7 @@ Public Class Frm_repanalysis
     ''' Types 5 and 6 compare two codes in one year. Both code boxes and both seek buttons are
     ''' shown, and the second year box stays hidden.
     ''' </summary>
-    Private Sub RadioButton5__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
+    Private Sub RadioButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
         Label1.Text = "ประจำปี"
         Label2.Text = "ระหว่างรหัสบัญชีย่อย"
         Label3.Text = "และรหัสบัญชีย่อย"
@@ -1385,7 +1385,7 @@ Public Class Frm_repanalysis
         BtnSeekBegin.Visible = True
         BtnSeekEnd.Visible = True
     End Sub
-    Private Sub RadioButton6__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.Click
+    Private Sub RadioButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton6.Click
         Label1.Text = "ประจำปี"
         Label2.Text = "ระหว่างรหัสบัญชีหลัก"
         Label3.Text = "และรหัสบัญชีหลัก"
@@ -1416,7 +1416,7 @@ Public Class Frm_repanalysis
     ''' box and its seek button are hidden. The code goes in TxtCodeEnd, which PrintData reads for
     ''' these types.
     ''' </summary>
-    Private Sub RadioButton7__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.Click
+    Private Sub RadioButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.Click
         Label1.Text = "เปรียบเทียบระหว่างปี"
         Label2.Text = "และปี"
         Label3.Text = "รหัสบัญชีย่อย"
@@ -1444,7 +1444,7 @@ Public Class Frm_repanalysis
         BtnSeekBegin.Visible = False
         BtnSeekEnd.Visible = True
     End Sub
-    Private Sub RadioButton8__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton8.Click
+    Private Sub RadioButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton8.Click
         Label1.Text = "เปรียบเทียบระหว่างปี"
         Label2.Text = "และปี"
         Label3.Text = "รหัสบัญชีหลัก"

@@ -101,12 +101,12 @@ Public Class Frm_repdetail
             Dim mysql As String
             Dim myReportFile As String
             Dim myDataTable As DataTable
-            Dim myDatafiled As String
+            Dim myDatafield As String
             Dim myCondition As String, myConditionbookcode As String
             Dim myYears As Integer
             Dim myBeginDate As DateTime, myEndDate As DateTime
-            Dim mysumfrist As Decimal, mysumdetail As Decimal, mysumresult As Decimal
-            Dim mysumfrists As Decimal, mysumdetails As Decimal, mysumresults As Decimal
+            Dim mysumfirst As Decimal, mysumdetail As Decimal, mysumresult As Decimal
+            Dim mysumfirsts As Decimal, mysumdetails As Decimal, mysumresults As Decimal
             Dim mysumdetailm As Decimal, mysumresultm As Decimal
             Dim mysumdetailb As Decimal, mysumresultb As Decimal
             Dim mysumdetailp As Decimal, mysumresultp As Decimal
@@ -119,19 +119,19 @@ Public Class Frm_repdetail
             myCmd = New OleDbCommand
 
             'ความถูกต้องของปีงบ สนง
-            If Microsoft.VisualBasic.Year(Date.Now) > 2500 Then
+            If Year(Date.Now) > 2500 Then
                 ' Years above 2500 are reduced by 543 and other years are kept, so 2566 becomes
                 ' 2023 and 2024 stays 2024.
-                myYears = Microsoft.VisualBasic.Year(Date.Now) - 543
+                myYears = Year(Date.Now) - 543
             Else
-                myYears = Microsoft.VisualBasic.Year(Date.Now)
+                myYears = Year(Date.Now)
             End If
 
             mysumresult = 0
-            mysumfrist = 0
+            mysumfirst = 0
             mysumdetail = 0
             mysumresults = 0
-            mysumfrists = 0
+            mysumfirsts = 0
             mysumdetails = 0
 
             Cursor.Current = Cursors.WaitCursor
@@ -206,9 +206,9 @@ Public Class Frm_repdetail
                 myDatareader.Read()
                 If myDatareader.HasRows Then
                     If IsDBNull(myDatareader("Summain")) = False Then
-                        mysumfrist = myDatareader("Summain")
+                        mysumfirst = myDatareader("Summain")
                     Else
-                        mysumfrist = 0
+                        mysumfirst = 0
                     End If
                 End If
                 myDatareader.Close()
@@ -216,7 +216,7 @@ Public Class Frm_repdetail
                 ' entries from myBeginaccday up to the day before the report starts. For example,
                 ' a summary total of 10,000 and net entries of -2,500 in that gap give a Forward
                 ' of 7,500.
-                mysumresults = mysumresult + mysumfrist
+                mysumresults = mysumresult + mysumfirst
 
                 'แสดงรายงาน-------------------
                 mysql = "Select  *  From  Maindata "
@@ -253,11 +253,11 @@ Public Class Frm_repdetail
 
                 ' This must match the table name given to Fill. Tables() returns Nothing for an
                 ' unknown name, and the Rows.Count test would then throw.
-                myDatafiled = "Maindata"  ' table used
+                myDatafield = "Maindata"  ' table used
                 myCondition = "ตั้งแต่วันที่ : " & TxtDaybegin.Text & " ถึงวันที่ : " & TxtDayend.Text & " "
                 ' When the period has no rows the report is not shown. Exit Sub inside the Try
                 ' still runs the Finally block, which restores the cursor and closes myConn.
-                If myDataset.Tables(myDatafiled).Rows.Count = 0 Then
+                If myDataset.Tables(myDatafield).Rows.Count = 0 Then
                     MessageBox.Show("ไม่พบข้อมูลที่ต้องการรายงานโปรดตรวจสอบ ! ", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     myConn.Close()
                     Exit Sub
@@ -361,13 +361,13 @@ Public Class Frm_repdetail
                 myDatareader.Read()
                 If myDatareader.HasRows Then
                     If IsDBNull(myDatareader("Summain")) = False Then
-                        mysumfrist = myDatareader("Summain")
+                        mysumfirst = myDatareader("Summain")
                     Else
-                        mysumfrist = 0
+                        mysumfirst = 0
                     End If
                 End If
                 myDatareader.Close()
-                mysumresults = mysumresult + mysumfrist
+                mysumresults = mysumresult + mysumfirst
 
                 'แสดงรายงาน-------------------
                 mysumdetail = 0
@@ -401,10 +401,10 @@ Public Class Frm_repdetail
                 End While
                 myDatareader.Close()
 
-                myDatafiled = "View_Maindata"  ' table used
+                myDatafield = "View_Maindata"  ' table used
                 ' The selected code is shown in the report header through ShowCondition.
                 myCondition = "ตั้งแต่วันที่ : " & TxtDaybegin.Text & "  ถึงวันที่ : " & TxtDayend.Text & "  รหัสบัญชีย่อย : " & TxtCode1.Text & ""
-                If myDataset.Tables(myDatafiled).Rows.Count = 0 Then
+                If myDataset.Tables(myDatafield).Rows.Count = 0 Then
                     MessageBox.Show("ไม่พบข้อมูลที่ต้องการรายงานโปรดตรวจสอบ ! ", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     myConn.Close()
                     Exit Sub
@@ -490,15 +490,15 @@ Public Class Frm_repdetail
                 myDatareader.Read()
                 If myDatareader.HasRows Then
                     If IsDBNull(myDatareader("Summain")) = False Then
-                        mysumfrist = myDatareader("Summain")
+                        mysumfirst = myDatareader("Summain")
                     Else
-                        mysumfrist = 0
+                        mysumfirst = 0
                     End If
                 End If
                 myDatareader.Close()
                 ' This uses the main-code total mysumresultm, not mysumresult from the sub-code
                 ' case.
-                mysumresults = mysumresultm + mysumfrist
+                mysumresults = mysumresultm + mysumfirst
 
                 'แสดงรายงาน-------------------
                 mysumdetailm = 0
@@ -536,9 +536,9 @@ Public Class Frm_repdetail
                 End While
                 myDatareader.Close()
 
-                myDatafiled = "View_Maindata"  ' table used
+                myDatafield = "View_Maindata"  ' table used
                 myCondition = "ตั้งแต่วันที่ : " & TxtDaybegin.Text & "  ถึงวันที่ : " & TxtDayend.Text & "  รหัสบัญชีหลัก : " & TxtCode1.Text & ""
-                If myDataset.Tables(myDatafiled).Rows.Count = 0 Then
+                If myDataset.Tables(myDatafield).Rows.Count = 0 Then
                     MessageBox.Show("ไม่พบข้อมูลที่ต้องการรายงานโปรดตรวจสอบ ! ", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     myConn.Close()
                     Exit Sub
@@ -625,15 +625,15 @@ Public Class Frm_repdetail
                 myDatareader.Read()
                 If myDatareader.HasRows Then
                     If IsDBNull(myDatareader("Summain")) = False Then
-                        mysumfrist = myDatareader("Summain")
+                        mysumfirst = myDatareader("Summain")
                     Else
-                        mysumfrist = 0
+                        mysumfirst = 0
                     End If
                 End If
                 myDatareader.Close()
                 ' The opening balance is the book code's summary total plus its net entries in the
                 ' gap before the start day.
-                mysumresults = mysumresultb + mysumfrist
+                mysumresults = mysumresultb + mysumfirst
 
                 'แสดงรายงาน-------------------
                 mysumdetailb = 0
@@ -670,12 +670,12 @@ Public Class Frm_repdetail
                 End While
                 myDatareader.Close()
 
-                myDatafiled = "View_Maindata"  ' table used
+                myDatafield = "View_Maindata"  ' table used
                 myCondition = "ตั้งแต่วันที่ : " & TxtDaybegin.Text & "  ถึงวันที่ : " & TxtDayend.Text & " "
                 ' The book code goes into its own report variable, Condition, instead of being
                 ' added to ShowCondition as in the other cases.
                 myConditionbookcode = "รหัสสมุด : " & TxtCode1.Text
-                If myDataset.Tables(myDatafiled).Rows.Count = 0 Then
+                If myDataset.Tables(myDatafield).Rows.Count = 0 Then
                     MessageBox.Show("ไม่พบข้อมูลที่ต้องการรายงานโปรดตรวจสอบ ! ", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     myConn.Close()
                     Exit Sub
@@ -763,15 +763,15 @@ Public Class Frm_repdetail
                 myDatareader.Read()
                 If myDatareader.HasRows Then
                     If IsDBNull(myDatareader("Summain")) = False Then
-                        mysumfrist = myDatareader("Summain")
+                        mysumfirst = myDatareader("Summain")
                     Else
-                        mysumfrist = 0
+                        mysumfirst = 0
                     End If
                 End If
                 myDatareader.Close()
                 ' This uses the project total mysumresultp, built the same way as the other code
                 ' cases.
-                mysumresults = mysumresultp + mysumfrist
+                mysumresults = mysumresultp + mysumfirst
 
                 'แสดงรายงาน-------------------
                 mysumdetailp = 0
@@ -813,9 +813,9 @@ Public Class Frm_repdetail
                 End While
                 myDatareader.Close()
 
-                myDatafiled = "View_Maindata"  ' table used
+                myDatafield = "View_Maindata"  ' table used
                 myCondition = "ตั้งแต่วันที่ : " & TxtDaybegin.Text & "  ถึงวันที่ : " & TxtDayend.Text & "  รหัสโครงการ : " & TxtCode1.Text & ""
-                If myDataset.Tables(myDatafiled).Rows.Count = 0 Then
+                If myDataset.Tables(myDatafield).Rows.Count = 0 Then
                     MessageBox.Show("ไม่พบข้อมูลที่ต้องการรายงานโปรดตรวจสอบ ! ", "Message", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     myConn.Close()
                     Exit Sub
@@ -1098,7 +1098,7 @@ Public Class Frm_repdetail
     ''' Each code report clears TxtCode1, so a code picked for one kind of report is not carried
     ''' over to another.
     ''' </summary>
-    Private Sub RadioButton2__Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
+    Private Sub RadioButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label3.Text = "รหัสบัญชีย่อย"
@@ -1111,7 +1111,7 @@ Public Class Frm_repdetail
         TxtCode1.Text = ""
         BtnSeek.Visible = True
     End Sub
-    Private Sub RadioButton3__Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
+    Private Sub RadioButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label3.Text = "รหัสบัญชีหลัก"
@@ -1124,7 +1124,7 @@ Public Class Frm_repdetail
         TxtCode1.Text = ""
         BtnSeek.Visible = True
     End Sub
-    Private Sub RadioButton4__Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
+    Private Sub RadioButton4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label3.Text = "รหัสสมุด"
@@ -1137,7 +1137,7 @@ Public Class Frm_repdetail
         TxtCode1.Text = ""
         BtnSeek.Visible = True
     End Sub
-    Private Sub RadioButton5__Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
+    Private Sub RadioButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton5.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label3.Text = "รหัสโครงการ"

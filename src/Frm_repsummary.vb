@@ -842,7 +842,7 @@ Public Class Frm_repsummary
         TxtDayend.Visible = True
     End Sub
 
-    Private Sub RadioButton2__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
+    Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label1.Visible = True
@@ -851,7 +851,7 @@ Public Class Frm_repsummary
         TxtDayend.Visible = True
     End Sub
 
-    Private Sub RadioButton3__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
+    Private Sub RadioButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton3.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label1.Visible = True
@@ -860,7 +860,7 @@ Public Class Frm_repsummary
         TxtDayend.Visible = True
     End Sub
 
-    Private Sub RadioButton4__Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
+    Private Sub RadioButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton4.Click
         Label1.Text = "ตั้งแต่วันที่"
         Label2.Text = "ถึงวันที่"
         Label1.Visible = True
